@@ -27,9 +27,10 @@ Namespace Cylaza.Sysatro.CAS.Core
             Using con As NpgsqlConnection = OpenConnection()
                 Using tran As NpgsqlTransaction = con.BeginTransaction()
                     Try
-                        Call New NpgsqlCommand("DELETE FROM fixed_head_order", con, tran).ExecuteNonQuery()
+                        Dim cmd As New NpgsqlCommand("DELETE FROM fixed_head_order", con, tran)
+                        cmd.ExecuteNonQuery()
                         For Each head As FixedHeadDTO In lsheadcode
-                            Dim cmd As New NpgsqlCommand("INSERT INTO fixed_head_order (pc_code, pcn_order) VALUES (@code, CAST(@order AS integer))", con, tran)
+                            cmd = New NpgsqlCommand("INSERT INTO fixed_head_order (pc_code, pcn_order) VALUES (@code, CAST(@order AS integer))", con, tran)
                             cmd.Parameters.AddWithValue("code", head.PC_CODE)
                             cmd.Parameters.AddWithValue("order", head.PCN_ORDER)
                             cmd.ExecuteNonQuery()
