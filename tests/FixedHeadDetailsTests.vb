@@ -44,12 +44,13 @@ Public Class FixedHeadDetailsTests
             form(row.Groups(1).Value) = row.Groups(3).Value
             form("rptfixedhead$" & row.Groups(2).Value & "$txtpcnorder") = orders(Array.IndexOf(Codes, row.Groups(3).Value))
         Next
+        Dim request As New HttpRequestMessage(HttpMethod.Post, Url)
         If async Then
             form("ScriptManager1") = "UpdatePanel1|btnsave"
             form("__ASYNCPOST") = "true"
+            request.Headers.Add("X-MicrosoftAjax", "Delta=true")
         End If
-        Dim request As New HttpRequestMessage(HttpMethod.Post, Url) With {.Content = New FormUrlEncodedContent(form)}
-        If async Then request.Headers.Add("X-MicrosoftAjax", "Delta=true")
+        request.Content = New FormUrlEncodedContent(form)
         Dim response As HttpResponseMessage = client.SendAsync(request).Result
         response.EnsureSuccessStatusCode()
         Return response.Content.ReadAsStringAsync().Result
