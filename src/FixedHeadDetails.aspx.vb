@@ -44,7 +44,6 @@ Public Class IP_FixedHeadSelection
 
         Dim lsheadcode As New List(Of FixedHeadDTO)
         Dim datesave, msg As String, i As Integer
-        Dim obj As New GenFunction
         Dim ipcordder As String
         Dim ipcode As String
         Dim re As Boolean = False
@@ -92,7 +91,7 @@ Public Class IP_FixedHeadSelection
         End If
 
         ' Runs on every save click, whatever the outcome.
-        obj.RunScript(Me, "SetPagination()", False)
+        genfun.RunScript(Me, "SetPagination()", False)
 
 
     End Sub
