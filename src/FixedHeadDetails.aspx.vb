@@ -1,5 +1,4 @@
 Imports System.Data
-Imports System.Data.SqlClient
 Imports System.Web.UI.HtmlControls
 Imports System.Web.UI.WebControls
 Imports Cylaza.Sysatro.CAS.Domain
@@ -43,7 +42,7 @@ Public Class IP_FixedHeadSelection
     Protected Sub btnsave_ServerClick(sender As Object, e As EventArgs) Handles btnsave.ServerClick
 
         Dim lsheadcode As New List(Of FixedHeadDTO)
-        Dim datesave, msg As String, i As Integer
+        Dim i As Integer
         Dim ipcordder As String
         Dim ipcode As String
         Dim re As Boolean = False
