@@ -43,7 +43,7 @@ Public Class IP_FixedHeadSelection
 
         Dim lsheadcode As New List(Of FixedHeadDTO)
         Dim i As Integer
-        Dim ipcordder As String
+        Dim ipcorder As String
         Dim ipcode As String
         Dim re As Boolean = False
         ' Nothing is saved unless hidResult holds a non-zero value.
@@ -57,13 +57,13 @@ Public Class IP_FixedHeadSelection
 
                 ' These IDs must match txtpcnorder and hdnpccode in the item template, or the
                 ' lookup fails.
-                ipcordder = CType(rptfixedhead.Items(i).FindControl("txtpcnorder"), TextBox).Text
+                ipcorder = CType(rptfixedhead.Items(i).FindControl("txtpcnorder"), TextBox).Text
 
                 ' Only text exactly "0" skips a head; an empty box or "00" is still added.
-                If ipcordder <> "0" Then
+                If ipcorder <> "0" Then
                     ipcode = CType(rptfixedhead.Items(i).FindControl("hdnpccode"), HtmlInputHidden).Value
                     head.PC_CODE = ipcode
-                    head.PCN_ORDER = ipcordder
+                    head.PCN_ORDER = ipcorder
                     lsheadcode.Add(head)
                 End If
             Next
